@@ -16,13 +16,13 @@ Namespace AJAXExamplesVBNET.AJAX.Examples.AjaxTimer.TimerWithManager
 		Protected message As Label
 		Protected userName As TextBox
 		Protected userNameHolder As TextBox
-		Protected userNamePanel As Panel
+		Protected userNamePanel As System.Web.UI.WebControls.Panel
 		Protected chatBox As System.Web.UI.HtmlControls.HtmlGenericControl
 		Protected usersList As ListBox
-		Protected chatRoomPanel As Panel
+		Protected chatRoomPanel As System.Web.UI.WebControls.Panel
 		Protected messageBox As TextBox
 		Protected Label1 As Label
-		Protected staticPanel As Panel
+		Protected staticPanel As System.Web.UI.WebControls.Panel
 		Protected Image1 As Image
 		Protected LoadingPanel1 As AjaxLoadingPanel
 		Protected Image2 As Image

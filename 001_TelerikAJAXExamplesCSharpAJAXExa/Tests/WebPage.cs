@@ -1,0 +1,78 @@
+using System;
+using System.Collections.Generic;
+using System.Net;
+using System.Net.Http;
+using System.Text.RegularExpressions;
+
+namespace AJAXExamplesCSharp.Tests
+{
+	/// <summary>
+	/// A page of the running site, used as a browser would: opened, then posted back with its
+	/// hidden fields and the fields that the user sets.
+	/// </summary>
+	public class WebPage
+	{
+		public const string Root = "http://127.0.0.1:8080/001_TelerikAJAXExamplesCSharpAJAXExa/src/";
+
+		private readonly HttpClient client = new HttpClient(new HttpClientHandler { CookieContainer = new CookieContainer() });
+		private readonly string url;
+
+		public string Html { get; private set; }
+
+		private WebPage(string path)
+		{
+			url = Root + path;
+			Html = Read(client.GetAsync(url).Result);
+		}
+
+		public static WebPage Open(string path)
+		{
+			return new WebPage(path);
+		}
+
+		/// <summary>Posts the page back with its hidden fields and these "name=value" fields.</summary>
+		public WebPage Post(params string[] fields)
+		{
+			List<KeyValuePair<string, string>> form = new List<KeyValuePair<string, string>>();
+			foreach (Match hidden in Regex.Matches(Html, "<input type=\"hidden\" name=\"([^\"]*)\" id=\"[^\"]*\" value=\"([^\"]*)\""))
+				form.Add(new KeyValuePair<string, string>(hidden.Groups[1].Value, WebUtility.HtmlDecode(hidden.Groups[2].Value)));
+			foreach (string field in fields)
+			{
+				int equals = field.IndexOf('=');
+				form.Add(new KeyValuePair<string, string>(field.Substring(0, equals), field.Substring(equals + 1)));
+			}
+			Html = Read(client.PostAsync(url, new FormUrlEncodedContent(form)).Result);
+			return this;
+		}
+
+		/// <summary>The content of the element with this ID, up to its first closing tag.</summary>
+		public string Text(string id)
+		{
+			Match match = Regex.Match(Html, "id=\"" + id + "\"[^>]*>(.*?)</", RegexOptions.Singleline);
+			Assert(match.Success, id);
+			return WebUtility.HtmlDecode(match.Groups[1].Value);
+		}
+
+		/// <summary>The value of the input with this ID.</summary>
+		public string Value(string id)
+		{
+			Match input = Regex.Match(Html, "<input[^>]*\\bid=\"" + id + "\"[^>]*>");
+			Assert(input.Success, id);
+			return WebUtility.HtmlDecode(Regex.Match(input.Value, "value=\"([^\"]*)\"").Groups[1].Value);
+		}
+
+		private void Assert(bool found, string id)
+		{
+			if (!found)
+				throw new Xunit.Sdk.XunitException("No element " + id + " in:\n" + Html);
+		}
+
+		private static string Read(HttpResponseMessage response)
+		{
+			string html = response.Content.ReadAsStringAsync().Result;
+			if (!response.IsSuccessStatusCode)
+				throw new Xunit.Sdk.XunitException((int)response.StatusCode + ":\n" + html);
+			return html;
+		}
+	}
+}

@@ -1,0 +1,52 @@
+Imports System.Net
+Imports System.Net.Http
+Imports System.Text.RegularExpressions
+
+''' <summary>
+''' A page of the running site, used as a browser would: opened, then posted back with its hidden
+''' fields and the fields that the user sets.
+''' </summary>
+Public Class WebPage
+    Public Const Root As String = "http://127.0.0.1:8080/002_Telerik/src/AJAXExamplesVBNET/AJAX/Examples/"
+
+    Private ReadOnly client As New HttpClient(New HttpClientHandler With {.CookieContainer = New CookieContainer()})
+    Private ReadOnly url As String
+
+    Public Property Html As String
+
+    Private Sub New(ByVal path As String)
+        url = Root & path
+        Html = Read(client.GetAsync(url).Result)
+    End Sub
+
+    Public Shared Function Open(ByVal path As String) As WebPage
+        Return New WebPage(path)
+    End Function
+
+    ''' <summary>Posts the page back with its hidden fields and these "name=value" fields.</summary>
+    Public Function Post(ByVal ParamArray fields() As String) As WebPage
+        Dim form As New List(Of KeyValuePair(Of String, String))
+        For Each hidden As Match In Regex.Matches(Html, "<input type=""hidden"" name=""([^""]*)"" id=""[^""]*"" value=""([^""]*)""")
+            form.Add(New KeyValuePair(Of String, String)(hidden.Groups(1).Value, WebUtility.HtmlDecode(hidden.Groups(2).Value)))
+        Next
+        For Each field As String In fields
+            Dim equals As Integer = field.IndexOf("="c)
+            form.Add(New KeyValuePair(Of String, String)(field.Substring(0, equals), field.Substring(equals + 1)))
+        Next
+        Html = Read(client.PostAsync(url, New FormUrlEncodedContent(form)).Result)
+        Return Me
+    End Function
+
+    ''' <summary>The content of the element with this ID, up to its first closing tag.</summary>
+    Public Function Text(ByVal id As String) As String
+        Dim found As Match = Regex.Match(Html, "id=""" & id & """[^>]*>(.*?)</", RegexOptions.Singleline)
+        If Not found.Success Then Throw New Xunit.Sdk.XunitException("No element " & id & " in:" & vbLf & Html)
+        Return WebUtility.HtmlDecode(found.Groups(1).Value)
+    End Function
+
+    Private Shared Function Read(ByVal response As HttpResponseMessage) As String
+        Dim content As String = response.Content.ReadAsStringAsync().Result
+        If Not response.IsSuccessStatusCode Then Throw New Xunit.Sdk.XunitException(CInt(response.StatusCode) & ":" & vbLf & content)
+        Return content
+    End Function
+End Class
