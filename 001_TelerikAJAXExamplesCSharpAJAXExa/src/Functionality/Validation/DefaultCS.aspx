@@ -22,7 +22,6 @@
 	<asp:Label ID="RequiredLabel" runat="server" Text="* required" />
 	<asp:ValidationSummary ID="ValidationSummary1" runat="server" />
 	<asp:Panel ID="Panel3" runat="server">
-		<asp:Image ID="Image1" runat="server" AlternateText="Register" />
 		<asp:Button ID="RegisterButton" runat="server" Text="Register" />
 		<asp:Label ID="Label3" runat="server" /><asp:Label ID="Label4" runat="server" />
 	</asp:Panel>
