@@ -7,7 +7,6 @@ set -eu
 cd "$(dirname "$0")"
 root=$PWD
 run=$root/obj/site
-export MONO_IOMAP=all
 
 build() {
   dotnet build 002_Telerik/src/Telerik.vbproj -nologo -v q
