@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
 # The example site: ./site.sh build | start | test
-#   build  builds both parts into bin/
+#   build  builds both parts into bin/ and makes each .mdb database from the .sql file beside it
 #   start  builds, then serves the site at http://127.0.0.1:8080/ in the foreground (Ctrl+C stops it)
 #   test   builds, starts the site, runs both test projects against it and stops the site
 set -eu
@@ -10,6 +10,10 @@ run=$root/obj/site
 
 build() {
   dotnet build 002_Telerik/src/Telerik.vbproj -nologo -v q
+  for sql in AJAX/Data/*.sql AJAX/data/*.sql Ajax/Data/*.sql; do
+    rm -f "${sql%.sql}.mdb"
+    sqlite3 "${sql%.sql}.mdb" < "$sql"
+  done
 }
 
 serve() {

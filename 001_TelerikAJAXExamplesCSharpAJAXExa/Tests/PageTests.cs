@@ -28,6 +28,59 @@ namespace AJAXExamplesCSharp.Tests
 		}
 
 		[Fact]
+		public void ManagerClientSideApiShowsTheDescriptionOfTheNameSentFromScript()
+		{
+			WebPage page = WebPage.Open("Manager/ClientSideAPI/DefaultCS.aspx");
+			Assert.Equal("A word processor document: the sales report of the second quarter.",
+				page.Post("__EVENTTARGET=RadAjaxManager1", "__EVENTARGUMENT=report.doc").Text("lblDescription"));
+			Assert.Equal("", page.Post("__EVENTTARGET=RadAjaxManager1", "__EVENTARGUMENT=unknown.txt").Text("lblDescription"));
+		}
+
+		[Fact]
+		public void ManagerFirstLookShowsTheMailsOfThePickedDayAndTheChosenMail()
+		{
+			WebPage page = WebPage.Open("Manager/FirstLook/DefaultCS.aspx");
+			Assert.Contains("2006 May", page.Html);
+			Assert.Contains("Build server is back", page.Html);
+			Assert.StartsWith("<p>Welcome on board!", page.Text("MessageBody"));
+			page.Post("__EVENTTARGET=Calendar1", "__EVENTARGUMENT=2339");
+			Assert.Contains("Build server is down", page.Html);
+			Assert.DoesNotContain("Build server is back", page.Html);
+			Assert.StartsWith("<p>Hi all,", page.Text("MessageBody"));
+			Assert.StartsWith("<p>The build server will be down", page.Post("__EVENTTARGET=EmailGrid$ctl02$Subject").Text("MessageBody"));
+		}
+
+		[Fact]
+		public void ManagerBlogShowsThePostOfThePickedDay()
+		{
+			WebPage page = WebPage.Open("Manager/Blog/DefaultCS.aspx");
+			Assert.Contains("<h2>Getting started with AJAX</h2>", page.Html);
+			page.Post("__EVENTTARGET=Calendar1", "__EVENTARGUMENT=2338");
+			Assert.Contains("<h2>Loading panels</h2>", page.Html);
+			Assert.DoesNotContain("<h2>Getting started with AJAX</h2>", page.Html);
+		}
+
+		[Fact]
+		public void SettingFocusFillsTheLowerListsBuildsThePathAndMovesTheFocus()
+		{
+			WebPage page = WebPage.Open("Functionality/SettingFocus/DefaultCS.aspx");
+			page.Post("cbSetFocus=on", "ddlContinents=1");
+			Assert.Equal("Europe", page.Text("lbPath"));
+			Assert.Contains("<option value=\"2\">Germany</option>", page.Html);
+			Assert.Contains("getElementById(\"ddlCountries\").focus()", page.Html);
+			page.Post("cbSetFocus=on", "ddlContinents=1", "ddlCountries=1");
+			Assert.Equal("Europe > France", page.Text("lbPath"));
+			Assert.Contains("getElementById(\"ddlCities\").focus()", page.Html);
+			page.Post("ddlContinents=1", "ddlCountries=1", "ddlCities=2");
+			Assert.Equal("Europe > France > Lyon", page.Text("lbPath"));
+			Assert.DoesNotContain(".focus()", page.Html);
+			page.Post("ddlContinents= - Select a continent - ", "ddlCountries=1", "ddlCities=2");
+			Assert.Equal("", page.Text("lbPath"));
+			Assert.Matches("<select name=\"ddlCountries\"[^>]*disabled", page.Html);
+			Assert.Matches("<select name=\"ddlCities\"[^>]*disabled", page.Html);
+		}
+
+		[Fact]
 		public void ShowingWebControlsShowsTheChosenControlAndItsValue()
 		{
 			WebPage page = WebPage.Open("Functionality/ShowingWebControls/DefaultCS.aspx");
@@ -36,7 +89,7 @@ namespace AJAXExamplesCSharp.Tests
 			Assert.Equal("US", page.Post("AjaxRadioButtonList=DropDownList", "ddlCountry=US").Text("Label1"));
 			page.Post("AjaxRadioButtonList=CheckBoxList");
 			Assert.DoesNotContain("id=\"ddlCountry\"", page.Html);
-			Assert.Equal("Red Blue ", page.Post("AjaxRadioButtonList=CheckBoxList", "CheckBoxList1$0=Red", "CheckBoxList1$2=Blue").Text("Label1"));
+			Assert.Equal("Red Blue ", page.Post("AjaxRadioButtonList=CheckBoxList", "CheckBoxList1$0=on", "CheckBoxList1$2=on").Text("Label1"));
 			page.Post("AjaxRadioButtonList=Button");
 			Assert.Equal("", page.Text("Label1"));
 			Assert.Equal("Submitted.", page.Post("AjaxRadioButtonList=Button", "Button1=Submit").Text("Label1"));

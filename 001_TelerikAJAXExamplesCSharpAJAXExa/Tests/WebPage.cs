@@ -30,12 +30,13 @@ namespace AJAXExamplesCSharp.Tests
 			return new WebPage(path);
 		}
 
-		/// <summary>Posts the page back with its hidden fields and these "name=value" fields.</summary>
+		/// <summary>Posts the page back with these "name=value" fields and the hidden fields that they do not set.</summary>
 		public WebPage Post(params string[] fields)
 		{
 			List<KeyValuePair<string, string>> form = new List<KeyValuePair<string, string>>();
 			foreach (Match hidden in Regex.Matches(Html, "<input type=\"hidden\" name=\"([^\"]*)\" id=\"[^\"]*\" value=\"([^\"]*)\""))
-				form.Add(new KeyValuePair<string, string>(hidden.Groups[1].Value, WebUtility.HtmlDecode(hidden.Groups[2].Value)));
+				if (!Array.Exists(fields, field => field.StartsWith(hidden.Groups[1].Value + "=")))
+					form.Add(new KeyValuePair<string, string>(hidden.Groups[1].Value, WebUtility.HtmlDecode(hidden.Groups[2].Value)));
 			foreach (string field in fields)
 			{
 				int equals = field.IndexOf('=');

@@ -21,6 +21,36 @@ Public Class PageTests
     End Sub
 
     <Fact>
+    Public Sub ManagerClientSideApiShowsTheDescriptionOfTheNameSentFromScript()
+        Dim page As WebPage = WebPage.Open("Manager/ClientSideAPI/Default.aspx")
+        Assert.Equal("A spreadsheet with the budget of the next year, by month.",
+            page.Post("__EVENTTARGET=RadAjaxManager1", "__EVENTARGUMENT=budget.xls").Text("lblDescription"))
+        Assert.Equal("", page.Post("__EVENTTARGET=RadAjaxManager1", "__EVENTARGUMENT=unknown.txt").Text("lblDescription"))
+    End Sub
+
+    <Fact>
+    Public Sub ManagerFirstLookShowsTheMailsOfThePickedDayAndTheChosenMail()
+        Dim page As WebPage = WebPage.Open("Manager/FirstLook/Default.aspx")
+        Assert.Contains("2006 May", page.Html)
+        Assert.Contains("Build server is back", page.Html)
+        Assert.StartsWith("<p>Welcome on board!", page.Text("MessageBody"))
+        page.Post("__EVENTTARGET=Calendar1", "__EVENTARGUMENT=2340")
+        Assert.Contains("Release notes for review", page.Html)
+        Assert.DoesNotContain("Build server is back", page.Html)
+        Assert.StartsWith("<p>Shall we meet for lunch", page.Text("MessageBody"))
+        Assert.StartsWith("<p>Please review", page.Post("__EVENTTARGET=EmailGrid$ctl03$Subject").Text("MessageBody"))
+    End Sub
+
+    <Fact>
+    Public Sub ManagerBlogShowsThePostOfThePickedDay()
+        Dim page As WebPage = WebPage.Open("Manager/Blog/Default.aspx")
+        Assert.Contains("<h2>Getting started with AJAX</h2>", page.Html)
+        page.Post("__EVENTTARGET=Calendar1", "__EVENTARGUMENT=2340")
+        Assert.Contains("<h2>Calendars and grids</h2>", page.Html)
+        Assert.DoesNotContain("<h2>Getting started with AJAX</h2>", page.Html)
+    End Sub
+
+    <Fact>
     Public Sub ShowingWebControlsShowsTheChosenControlAndItsValue()
         Dim page As WebPage = WebPage.Open("Functionality/ShowingWebControls/Default.aspx")
         Assert.Equal("BG", page.Post("AjaxRadioButtonList=DropDownList").Text("Label1"))
@@ -28,7 +58,7 @@ Public Class PageTests
         Assert.Equal("US", page.Post("AjaxRadioButtonList=DropDownList", "ddlCountry=US").Text("Label1"))
         page.Post("AjaxRadioButtonList=CheckBoxList")
         Assert.DoesNotContain("id=""ddlCountry""", page.Html)
-        Assert.Equal("Red Blue ", page.Post("AjaxRadioButtonList=CheckBoxList", "CheckBoxList1$0=Red", "CheckBoxList1$2=Blue").Text("Label1"))
+        Assert.Equal("Red Blue ", page.Post("AjaxRadioButtonList=CheckBoxList", "CheckBoxList1$0=on", "CheckBoxList1$2=on").Text("Label1"))
         page.Post("AjaxRadioButtonList=Button")
         Assert.Equal("", page.Text("Label1"))
         Assert.Equal("Submitted.", page.Post("AjaxRadioButtonList=Button", "Button1=Submit").Text("Label1"))

@@ -23,11 +23,13 @@ Public Class WebPage
         Return New WebPage(path)
     End Function
 
-    ''' <summary>Posts the page back with its hidden fields and these "name=value" fields.</summary>
+    ''' <summary>Posts the page back with these "name=value" fields and the hidden fields that they do not set.</summary>
     Public Function Post(ByVal ParamArray fields() As String) As WebPage
         Dim form As New List(Of KeyValuePair(Of String, String))
         For Each hidden As Match In Regex.Matches(Html, "<input type=""hidden"" name=""([^""]*)"" id=""[^""]*"" value=""([^""]*)""")
-            form.Add(New KeyValuePair(Of String, String)(hidden.Groups(1).Value, WebUtility.HtmlDecode(hidden.Groups(2).Value)))
+            If Not Array.Exists(fields, Function(field) field.StartsWith(hidden.Groups(1).Value & "=")) Then
+                form.Add(New KeyValuePair(Of String, String)(hidden.Groups(1).Value, WebUtility.HtmlDecode(hidden.Groups(2).Value)))
+            End If
         Next
         For Each field As String In fields
             Dim equals As Integer = field.IndexOf("="c)
