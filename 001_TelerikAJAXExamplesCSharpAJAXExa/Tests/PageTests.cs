@@ -1,3 +1,5 @@
+using System;
+using System.Linq;
 using System.Text.RegularExpressions;
 using Xunit;
 
@@ -78,6 +80,91 @@ namespace AJAXExamplesCSharp.Tests
 			Assert.Equal("", page.Text("lbPath"));
 			Assert.Matches("<select name=\"ddlCountries\"[^>]*disabled", page.Html);
 			Assert.Matches("<select name=\"ddlCities\"[^>]*disabled", page.Html);
+		}
+
+		[Fact]
+		public void PanelFirstLookSortsOnlyTheClickedGridWithTheDirectionAlternating()
+		{
+			WebPage page = WebPage.Open("Panel/FirstLook/DefaultCS.aspx");
+			Assert.Equal("01234 43210", Items(page));
+			Assert.Equal("01234 43210", Items(page.Post("__EVENTTARGET=Datagrid1$ctl00$ctl00")));
+			Assert.Equal("43210 43210", Items(page.Post("__EVENTTARGET=Datagrid1$ctl00$ctl00")));
+			Assert.Equal("43210 01234", Items(page.Post("__EVENTTARGET=Datagrid2$ctl00$ctl00")));
+		}
+
+		[Fact]
+		public void RecreateScriptsLoadsTheGalleryInTheChosenVariantAndButton2HidesItself()
+		{
+			WebPage page = WebPage.Open("Panel/RecreateScripts/DefaultCS.aspx");
+			Assert.DoesNotContain("id=\"Button2\"", page.Html);
+			page.Post("ImageButton3.x=5", "ImageButton3.y=5");
+			Assert.Contains("<script type=\"text/javascript\" src=\"Galery.js\"></script>", page.Html);
+			Assert.Contains("CreateImageGalery('_sepia')", page.Html);
+			Assert.DoesNotContain("id=\"Button2\"", page.Post("Button2=Hide this button").Html);
+			Assert.DoesNotContain("CreateImageGalery", page.Html);
+		}
+
+		[Fact]
+		public void TimerWithManagerSharesTheRoomBetweenVisitors()
+		{
+			string ann = "Ann" + Guid.NewGuid().ToString("N"), bob = "Bob" + Guid.NewGuid().ToString("N");
+			WebPage first = WebPage.Open("AjaxTimer/TimerWithManager/DefaultCS.aspx"), second = WebPage.Open("AjaxTimer/TimerWithManager/DefaultCS.aspx");
+			Assert.Equal("Please, provide another username!<br>", first.Post("userName= ", "enterButton=Enter the room").Text("message"));
+			Assert.DoesNotContain("__doPostBack(\"timer1\"", first.Html);
+			first.Post("userName=" + ann, "enterButton=Enter the room");
+			Assert.Contains("__doPostBack(\"timer1\", ''); }, 5000)", first.Html);
+			Assert.Equal("Please, provide another username!<br>", second.Post("userName=" + ann, "enterButton=Enter the room").Text("message"));
+			second.Post("userName=" + bob, "enterButton=Enter the room");
+			Assert.Contains("User \"" + bob + "\" joined the room.", first.Post("__EVENTTARGET=timer1").Html);
+			Assert.Contains("<b>" + ann + ":</b> Hello", first.Post("messageBox=Hello", "sendButton=Send").Html);
+			Assert.Contains("<b>" + ann + ":</b> Hello", second.Post("__EVENTTARGET=timer1").Html);
+		}
+
+		[Fact]
+		public void TimerInPanelShowsNewFiguresOnEachTick()
+		{
+			WebPage page = WebPage.Open("AjaxTimer/TimerInPanel/DefaultCS.aspx");
+			string figures = Figures(page);
+			Assert.Equal(4, Regex.Matches(page.Html, "src=\"image[12]\\.jpg\"").Count);
+			Assert.Contains("__doPostBack(\"RadAjaxTimer1\", ''); }, 3000)", page.Html);
+			Assert.NotEqual(figures, Figures(page.Post("__EVENTTARGET=RadAjaxTimer1")));
+		}
+
+		[Theory]
+		[InlineData("Common/LoadingImages/DefaultCS.aspx")]
+		[InlineData("LoadingPanel/LoadingImages/DefaultCS.aspx")]
+		public void LoadingImagesShowsTheChosenPanelForButton1AndRunsThePageScript(string path)
+		{
+			WebPage page = WebPage.Open(path);
+			Assert.Contains("RadAjax.settings.push([\"Button1\", \"LoadingPanel1\"]);", page.Html);
+			Assert.Contains("RadAjax.sent.push(\"DisableControls\");", page.Post("rbLoadingImagesChooser=Loadingpanel5").Html);
+			Assert.Contains("RadAjax.settings.push([\"Button1\", \"Loadingpanel5\"]);", page.Html);
+			page.Post("rbLoadingImagesChooser=Loadingpanel5", "Button1=Send a slow request");
+			Assert.Contains("RadAjax.settings.push([\"Button1\", \"Loadingpanel5\"]);", page.Html);
+			Assert.Contains("RadAjax.loaded.push(function () { EnableControls(); });", page.Html);
+		}
+
+		[Fact]
+		public void TransparencySetsBothLoadingPanelsAndTheGridSorts()
+		{
+			WebPage page = WebPage.Open("LoadingPanel/Transparency/DefaultCS.aspx");
+			page.Post("TextBox1=40", "Button1=Set");
+			Assert.Contains("<div id=\"LoadingPanel1\" style=\"display:none;opacity:0.6;", page.Html);
+			Assert.Contains("<div id=\"LoadingPanel2\" style=\"display:none;opacity:0.6;", page.Html);
+			Assert.Equal("<td>4</td>,<td>3</td>,<td>2</td>,<td>1</td>,<td>0</td>",
+				string.Join(",", Regex.Matches(page.Post("TextBox1=40", "__EVENTTARGET=Datagrid1$ctl00$ctl00").Html, "<td>\\d</td>")));
+		}
+
+		/// <summary>The rows' numbers of both grids, as "01234 43210".</summary>
+		private static string Items(WebPage page)
+		{
+			string items = string.Join("", Regex.Matches(page.Html, "<td>Item (\\d)</td>").Select(item => item.Groups[1].Value));
+			return items.Substring(0, 5) + " " + items.Substring(5);
+		}
+
+		private static string Figures(WebPage page)
+		{
+			return string.Join(",", Regex.Matches(page.Html, "<td>(\\d{4})</td>").Select(figure => figure.Groups[1].Value));
 		}
 
 		[Fact]

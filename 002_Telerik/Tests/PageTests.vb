@@ -1,3 +1,4 @@
+Imports System.Text.RegularExpressions
 Imports Xunit
 
 Public Class PageTests
@@ -49,6 +50,69 @@ Public Class PageTests
         Assert.Contains("<h2>Calendars and grids</h2>", page.Html)
         Assert.DoesNotContain("<h2>Getting started with AJAX</h2>", page.Html)
     End Sub
+
+    <Fact>
+    Public Sub PanelFirstLookSortsOnlyTheClickedGridWithTheDirectionAlternating()
+        Dim page As WebPage = WebPage.Open("Panel/FirstLook/Default.aspx")
+        Assert.Equal("01234 43210", Items(page))
+        Assert.Equal("01234 43210", Items(page.Post("__EVENTTARGET=Datagrid1$ctl00$ctl00")))
+        Assert.Equal("43210 43210", Items(page.Post("__EVENTTARGET=Datagrid1$ctl00$ctl00")))
+        Assert.Equal("43210 01234", Items(page.Post("__EVENTTARGET=Datagrid2$ctl00$ctl00")))
+    End Sub
+
+    <Fact>
+    Public Sub TimerWithManagerSharesTheRoomBetweenVisitors()
+        Dim ann As String = "Ann" & Guid.NewGuid().ToString("N"), bob As String = "Bob" & Guid.NewGuid().ToString("N")
+        Dim first As WebPage = WebPage.Open("AjaxTimer/TimerWithManager/Default.aspx"), second As WebPage = WebPage.Open("AjaxTimer/TimerWithManager/Default.aspx")
+        Assert.Equal("Please, provide another username!<br>", first.Post("userName= ", "enterButton=Enter the room").Text("message"))
+        Assert.DoesNotContain("__doPostBack(""timer1""", first.Html)
+        first.Post("userName=" & ann, "enterButton=Enter the room")
+        Assert.Contains("__doPostBack(""timer1"", ''); }, 5000)", first.Html)
+        Assert.Equal("Please, provide another username!<br>", second.Post("userName=" & ann, "enterButton=Enter the room").Text("message"))
+        second.Post("userName=" & bob, "enterButton=Enter the room")
+        Assert.Contains("User """ & bob & """ joined the room.", first.Post("__EVENTTARGET=timer1").Html)
+        Assert.Contains("<b>" & ann & ":</b> Hello", first.Post("messageBox=Hello", "sendButton=Send").Html)
+        Assert.Contains("<b>" & ann & ":</b> Hello", second.Post("__EVENTTARGET=timer1").Html)
+    End Sub
+
+    <Fact>
+    Public Sub TimerInPanelShowsNewFiguresOnEachTick()
+        Dim page As WebPage = WebPage.Open("AjaxTimer/TimerInPanel/Default.aspx")
+        Dim figures As String = Numbers(page, "<td>(\d{4})</td>")
+        Assert.Equal(4, Regex.Matches(page.Html, "src=""image[12]\.jpg""").Count)
+        Assert.Contains("__doPostBack(""RadAjaxTimer1"", ''); }, 3000)", page.Html)
+        Assert.NotEqual(figures, Numbers(page.Post("__EVENTTARGET=RadAjaxTimer1"), "<td>(\d{4})</td>"))
+    End Sub
+
+    <Fact>
+    Public Sub LoadingImagesShowsTheChosenPanelForButton1AndRunsThePageScript()
+        Dim page As WebPage = WebPage.Open("LoadingPanel/LoadingImages/Default.aspx")
+        Assert.Contains("RadAjax.settings.push([""Button1"", ""LoadingPanel1""]);", page.Html)
+        Assert.Contains("RadAjax.sent.push(""DisableControls"");", page.Post("rbLoadingImagesChooser=LoadingVerticalBar").Html)
+        Assert.Contains("RadAjax.settings.push([""Button1"", ""LoadingVerticalBar""]);", page.Html)
+        page.Post("rbLoadingImagesChooser=LoadingVerticalBar", "Button1=Send a slow request")
+        Assert.Contains("RadAjax.settings.push([""Button1"", ""LoadingVerticalBar""]);", page.Html)
+        Assert.Contains("RadAjax.loaded.push(function () { EnableControls(); });", page.Html)
+    End Sub
+
+    <Fact>
+    Public Sub TransparencySetsBothLoadingPanelsAndTheGridSorts()
+        Dim page As WebPage = WebPage.Open("LoadingPanel/Transparency/Default.aspx")
+        page.Post("TextBox1=25", "Button1=Set")
+        Assert.Contains("<div id=""LoadingPanel1"" style=""display:none;opacity:0.75;", page.Html)
+        Assert.Contains("<div id=""LoadingPanel2"" style=""display:none;opacity:0.75;", page.Html)
+        Assert.Equal("43210", Numbers(page.Post("TextBox1=25", "__EVENTTARGET=Datagrid1$ctl00$ctl00"), "<td>(\d)</td>"))
+    End Sub
+
+    ''' <summary>The rows' numbers of both grids, as "01234 43210".</summary>
+    Private Shared Function Items(ByVal page As WebPage) As String
+        Dim found As String = Numbers(page, "<td>Item (\d)</td>")
+        Return found.Substring(0, 5) & " " & found.Substring(5)
+    End Function
+
+    Private Shared Function Numbers(ByVal page As WebPage, ByVal pattern As String) As String
+        Return String.Join("", Regex.Matches(page.Html, pattern).Cast(Of Match)().Select(Function(found) found.Groups(1).Value))
+    End Function
 
     <Fact>
     Public Sub ShowingWebControlsShowsTheChosenControlAndItsValue()

@@ -76,7 +76,7 @@ namespace Telerik.WebControls
 window.addEventListener('load', function () {
   var postBack = window.__doPostBack;
   if (postBack) window.__doPostBack = function (target, argument) {
-    RadAjax.start(document.getElementById(target.replace(/\$/g, '_')));
+    RadAjax.start(document.getElementById(target.replace(/\$/g, '_')) || document.activeElement);
     postBack(target, argument);
   };
   document.forms[0].addEventListener('submit', function (e) { if (!e.defaultPrevented) RadAjax.start(e.submitter); });

@@ -141,6 +141,7 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.LoadingPanel.Transparency
 		/// </summary>
 		private void InitializeComponent()
 		{    
+			this.Datagrid1.SortCommand += new System.Web.UI.WebControls.DataGridSortCommandEventHandler(this.Datagrid_SortCommand);
 			this.Button1.Click += new System.EventHandler(this.Button1_Click);
 			this.Load += new System.EventHandler(this.Page_Load);
 		}
