@@ -168,6 +168,79 @@ namespace AJAXExamplesCSharp.Tests
 		}
 
 		[Fact]
+		public void RedirectShowsTheFrameAndSendsItToTheChosenUrl()
+		{
+			Assert.Contains("<iframe id=\"frame1\" name=\"frame1\" src=\"DefaultFrameCS.aspx\"", WebPage.Open("Functionality/Redirect/DefaultCS.aspx").Html);
+			WebPage frame = WebPage.Open("Functionality/Redirect/DefaultFrameCS.aspx").Post("list1=../ViewState/DefaultCS.aspx");
+			Assert.Contains("<title>ViewState</title>", frame.Html);
+		}
+
+		[Fact]
+		public void FormValuesFiltersSavesEditsAndDeletesContacts()
+		{
+			WebPage page = WebPage.Open("Common/FormValues/DefaultCS.aspx");
+			Assert.Equal(6, Contacts(page).Length);
+			Assert.Equal(new[] { "Brett Garsed/Work", "Rey Mysterio/Work", "Yngwie Malmsteen/Work" }, Contacts(page.Post("contactsFilterDropDown=Work", "type=personalRadioButton")));
+			page.Post("contactsFilterDropDown=All", "type=workRadioButton");
+			Assert.Contains("<option value=\"Engineering\">Engineering</option>", page.Html);
+			Assert.Contains("<option value=\"Foreign\">Foreign</option>", page.Html);
+			page.Post("contactsFilterDropDown=All", "type=workRadioButton", "nameBox=Ann Lee", "emailBox=ann@domain.com", "saveButton.x=1", "saveButton.y=1");
+			Assert.Equal("Ann Lee/Work", Contacts(page)[6]);
+			Assert.Equal("", page.Value("nameBox"));
+			Assert.Equal(7, Contacts(page.Post("contactsFilterDropDown=All", "type=workRadioButton", "nameBox=", "emailBox=x@domain.com", "saveButton.x=1", "saveButton.y=1")).Length);
+			page.Post("contactsFilterDropDown=All", "type=personalRadioButton", "nameBox=Someone", "emailBox=ann@domain.com", "saveButton.x=1", "saveButton.y=1");
+			Assert.Equal("Someone/Personal", Contacts(page)[6]);
+			page.Post("contactsFilterDropDown=All", "type=workRadioButton", "__EVENTTARGET=contactsGrid$ctl02$ctl00");
+			Assert.Equal("Steve Vai", page.Value("nameBox"));
+			Assert.Matches("id=\"personalRadioButton\" type=\"radio\" name=\"type\" value=\"personalRadioButton\" checked=\"checked\"", page.Html);
+			Assert.DoesNotMatch("id=\"workRadioButton\"[^>]*checked", page.Html);
+			page.Post("contactsFilterDropDown=All", "type=personalRadioButton", "__EVENTTARGET=contactsGrid$ctl02$ctl01");
+			Assert.DoesNotContain("Steve Vai/Personal", Contacts(page));
+			Assert.Equal(6, Contacts(page).Length);
+		}
+
+		[Fact]
+		public void FileUploadLogsTheNickAndTheFile()
+		{
+			WebPage page = WebPage.Open("Common/FileUpload/DefaultCS.aspx");
+			Assert.Contains("<b>Nick name</b>: Ann<br /><b>Filename</b>: notes.txt<br /><b>File Size</b>: 11 bytes",
+				page.Upload("FileUpload1", "notes.txt", "hello world", "NickTextBox=Ann", "ButtonSend=Send").Html);
+			Assert.Contains("<b>Nick name</b>: Ann<br />No uploaded files yet.", page.Post("NickTextBox=Ann", "ButtonSend=Send").Html);
+		}
+
+		[Fact]
+		public void LoadingUserControlsLogsInShowsChangesAndSearchesTheTasks()
+		{
+			WebPage page = WebPage.Open("Common/LoadingUserControls/DefaultCS.aspx");
+			Assert.Contains("Not logged yet.", page.Html);
+			Assert.Contains("To access this control you have to log in.", page.Post("__EVENTTARGET=lbSearch").Html);
+			Assert.Contains("To access this control you have to log in.", page.Post("__EVENTTARGET=lbTasks").Html);
+			page.Post("__EVENTTARGET=lbLogin").Post("LoginCS$tbUserName=user", "LoginCS$tbPassword=wrong", "LoginCS$btnLogin=Log in");
+			Assert.Equal("Invalid user name or password.", page.Text("LoginCS_Label5"));
+			page.Post("LoginCS$tbUserName=user", "LoginCS$tbPassword=pass", "LoginCS$btnLogin=Log in");
+			Assert.Equal("Task1 Task2 Task3 Task4 Task5", Tasks(page));
+			Assert.Equal("Task1 Task2 Task3 Task4 Task5 Write a report", Tasks(page.Post("TasksCS$TextBox1=Write a report", "TasksCS$Button1=Add a task")));
+			Assert.Equal("Task2 Task3 Task4 Task5 Write a report", Tasks(page.Post("__EVENTTARGET=TasksCS$DataGrid1$ctl01$ctl00")));
+			page.Post("__EVENTTARGET=lbSearch").Post("SearchCS$TextBox1=report", "SearchCS$Button1=Search");
+			Assert.Equal("Write a report", Tasks(page));
+			page.Post("__EVENTTARGET=lbLogin").Post("LoginCS$btnLogin=Log out");
+			Assert.Contains("Not logged yet.", page.Html);
+			Assert.Contains("To access this control you have to log in.", page.Post("__EVENTTARGET=lbTasks").Html);
+		}
+
+		/// <summary>The contacts grid's rows, as "Name/Type".</summary>
+		private static string[] Contacts(WebPage page)
+		{
+			return Regex.Matches(page.Html, "<tr>\\s*<td>([^<]*)</td><td>[^<]*</td><td>([^<]*)</td>")
+				.Skip(1).Select(row => row.Groups[1].Value + "/" + row.Groups[2].Value).ToArray();
+		}
+
+		private static string Tasks(WebPage page)
+		{
+			return string.Join(" ", Regex.Matches(page.Html, "<td>([^<]*)</td><td>(True|False)</td>").Select(task => task.Groups[1].Value));
+		}
+
+		[Fact]
 		public void ShowingWebControlsShowsTheChosenControlAndItsValue()
 		{
 			WebPage page = WebPage.Open("Functionality/ShowingWebControls/DefaultCS.aspx");

@@ -33,6 +33,21 @@ namespace AJAXExamplesCSharp.Tests
 		/// <summary>Posts the page back with these "name=value" fields and the hidden fields that they do not set.</summary>
 		public WebPage Post(params string[] fields)
 		{
+			return Send(new FormUrlEncodedContent(Form(fields)));
+		}
+
+		/// <summary>Posts the page back as a form with a file field holding a file of this name and text.</summary>
+		public WebPage Upload(string fileField, string fileName, string text, params string[] fields)
+		{
+			MultipartFormDataContent form = new MultipartFormDataContent();
+			foreach (KeyValuePair<string, string> field in Form(fields))
+				form.Add(new StringContent(field.Value), field.Key);
+			form.Add(new ByteArrayContent(System.Text.Encoding.UTF8.GetBytes(text)), fileField, fileName);
+			return Send(form);
+		}
+
+		private List<KeyValuePair<string, string>> Form(string[] fields)
+		{
 			List<KeyValuePair<string, string>> form = new List<KeyValuePair<string, string>>();
 			foreach (Match hidden in Regex.Matches(Html, "<input type=\"hidden\" name=\"([^\"]*)\" id=\"[^\"]*\" value=\"([^\"]*)\""))
 				if (!Array.Exists(fields, field => field.StartsWith(hidden.Groups[1].Value + "=")))
@@ -42,7 +57,12 @@ namespace AJAXExamplesCSharp.Tests
 				int equals = field.IndexOf('=');
 				form.Add(new KeyValuePair<string, string>(field.Substring(0, equals), field.Substring(equals + 1)));
 			}
-			Html = Read(client.PostAsync(url, new FormUrlEncodedContent(form)).Result);
+			return form;
+		}
+
+		private WebPage Send(HttpContent form)
+		{
+			Html = Read(client.PostAsync(url, form).Result);
 			return this;
 		}
 

@@ -244,6 +244,7 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.Common.FormValues
 			nameBox.Text = (string)row["Name"];
 			emailBox.Text = (string)row["Email"];
 
+			personalRadioButton.Checked = workRadioButton.Checked = false;
 			if((string)row["Type"] == "Personal")
 				personalRadioButton.Checked = true;
 			else
