@@ -124,10 +124,10 @@ namespace AJAXExamplesCSharp.Tests
 		public void TimerInPanelShowsNewFiguresOnEachTick()
 		{
 			WebPage page = WebPage.Open("AjaxTimer/TimerInPanel/DefaultCS.aspx");
-			string figures = Figures(page);
+			string figures = Numbers(page, "<td>(\\d{4})</td>");
 			Assert.Equal(4, Regex.Matches(page.Html, "src=\"image[12]\\.jpg\"").Count);
 			Assert.Contains("__doPostBack(\"RadAjaxTimer1\", ''); }, 3000)", page.Html);
-			Assert.NotEqual(figures, Figures(page.Post("__EVENTTARGET=RadAjaxTimer1")));
+			Assert.NotEqual(figures, Numbers(page.Post("__EVENTTARGET=RadAjaxTimer1"), "<td>(\\d{4})</td>"));
 		}
 
 		[Theory]
@@ -151,20 +151,7 @@ namespace AJAXExamplesCSharp.Tests
 			page.Post("TextBox1=40", "Button1=Set");
 			Assert.Contains("<div id=\"LoadingPanel1\" style=\"display:none;opacity:0.6;", page.Html);
 			Assert.Contains("<div id=\"LoadingPanel2\" style=\"display:none;opacity:0.6;", page.Html);
-			Assert.Equal("<td>4</td>,<td>3</td>,<td>2</td>,<td>1</td>,<td>0</td>",
-				string.Join(",", Regex.Matches(page.Post("TextBox1=40", "__EVENTTARGET=Datagrid1$ctl00$ctl00").Html, "<td>\\d</td>")));
-		}
-
-		/// <summary>The rows' numbers of both grids, as "01234 43210".</summary>
-		private static string Items(WebPage page)
-		{
-			string items = string.Join("", Regex.Matches(page.Html, "<td>Item (\\d)</td>").Select(item => item.Groups[1].Value));
-			return items.Substring(0, 5) + " " + items.Substring(5);
-		}
-
-		private static string Figures(WebPage page)
-		{
-			return string.Join(",", Regex.Matches(page.Html, "<td>(\\d{4})</td>").Select(figure => figure.Groups[1].Value));
+			Assert.Equal("43210", Numbers(page.Post("TextBox1=40", "__EVENTTARGET=Datagrid1$ctl00$ctl00"), "<td>(\\d)</td>"));
 		}
 
 		[Fact]
@@ -228,18 +215,6 @@ namespace AJAXExamplesCSharp.Tests
 			Assert.Contains("To access this control you have to log in.", page.Post("__EVENTTARGET=lbTasks").Html);
 		}
 
-		/// <summary>The contacts grid's rows, as "Name/Type".</summary>
-		private static string[] Contacts(WebPage page)
-		{
-			return Regex.Matches(page.Html, "<tr>\\s*<td>([^<]*)</td><td>[^<]*</td><td>([^<]*)</td>")
-				.Skip(1).Select(row => row.Groups[1].Value + "/" + row.Groups[2].Value).ToArray();
-		}
-
-		private static string Tasks(WebPage page)
-		{
-			return string.Join(" ", Regex.Matches(page.Html, "<td>([^<]*)</td><td>(True|False)</td>").Select(task => task.Groups[1].Value));
-		}
-
 		[Fact]
 		public void ShowingWebControlsShowsTheChosenControlAndItsValue()
 		{
@@ -293,6 +268,31 @@ namespace AJAXExamplesCSharp.Tests
 		public void PersistJavaScriptRecreatesTheScripts()
 		{
 			Assert.Equal("Scripts recreated!", WebPage.Open("Common/PersistJavaScript/DefaultCS.aspx").Post("Button1=Recreate scripts").Value("Button1"));
+		}
+
+		/// <summary>The rows' numbers of both grids, as "01234 43210".</summary>
+		private static string Items(WebPage page)
+		{
+			string items = Numbers(page, "<td>Item (\\d)</td>");
+			return items.Substring(0, 5) + " " + items.Substring(5);
+		}
+
+		/// <summary>The first groups of the pattern's matches, joined.</summary>
+		private static string Numbers(WebPage page, string pattern)
+		{
+			return string.Join("", Regex.Matches(page.Html, pattern).Select(found => found.Groups[1].Value));
+		}
+
+		/// <summary>The contacts grid's rows, as "Name/Type".</summary>
+		private static string[] Contacts(WebPage page)
+		{
+			return Regex.Matches(page.Html, "<tr>\\s*<td>([^<]*)</td><td>[^<]*</td><td>([^<]*)</td>")
+				.Skip(1).Select(row => row.Groups[1].Value + "/" + row.Groups[2].Value).ToArray();
+		}
+
+		private static string Tasks(WebPage page)
+		{
+			return string.Join(" ", Regex.Matches(page.Html, "<td>([^<]*)</td><td>(True|False)</td>").Select(task => task.Groups[1].Value));
 		}
 	}
 }

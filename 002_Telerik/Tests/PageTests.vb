@@ -104,16 +104,6 @@ Public Class PageTests
         Assert.Equal("43210", Numbers(page.Post("TextBox1=25", "__EVENTTARGET=Datagrid1$ctl00$ctl00"), "<td>(\d)</td>"))
     End Sub
 
-    ''' <summary>The rows' numbers of both grids, as "01234 43210".</summary>
-    Private Shared Function Items(ByVal page As WebPage) As String
-        Dim found As String = Numbers(page, "<td>Item (\d)</td>")
-        Return found.Substring(0, 5) & " " & found.Substring(5)
-    End Function
-
-    Private Shared Function Numbers(ByVal page As WebPage, ByVal pattern As String) As String
-        Return String.Join("", Regex.Matches(page.Html, pattern).Cast(Of Match)().Select(Function(found) found.Groups(1).Value))
-    End Function
-
     <Fact>
     Public Sub ShowingWebControlsShowsTheChosenControlAndItsValue()
         Dim page As WebPage = WebPage.Open("Functionality/ShowingWebControls/Default.aspx")
@@ -151,4 +141,15 @@ Public Class PageTests
         Assert.Equal("1", page.Post("Button1=Postback").Text("Label1"))
         Assert.Equal("1", page.Post("AjaxButton1=AJAX request").Text("Label1"))
     End Sub
+
+    ''' <summary>The rows' numbers of both grids, as "01234 43210".</summary>
+    Private Shared Function Items(ByVal page As WebPage) As String
+        Dim found As String = Numbers(page, "<td>Item (\d)</td>")
+        Return found.Substring(0, 5) & " " & found.Substring(5)
+    End Function
+
+    ''' <summary>The first groups of the pattern's matches, joined.</summary>
+    Private Shared Function Numbers(ByVal page As WebPage, ByVal pattern As String) As String
+        Return String.Join("", Regex.Matches(page.Html, pattern).Cast(Of Match)().Select(Function(found) found.Groups(1).Value))
+    End Function
 End Class
