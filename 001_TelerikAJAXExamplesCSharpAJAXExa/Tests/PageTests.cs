@@ -270,6 +270,24 @@ namespace AJAXExamplesCSharp.Tests
 			Assert.Equal("Scripts recreated!", WebPage.Open("Common/PersistJavaScript/DefaultCS.aspx").Post("Button1=Recreate scripts").Value("Button1"));
 		}
 
+		[Fact]
+		public void NewsListsTheTitlesAndShowsTheChosenItemOfTheRemoteService()
+		{
+			WebPage page = WebPage.Open("ServiceManager/News/DefaultCS.aspx");
+			Assert.Matches("(?s)>AJAX controls released<.*>Web services from page script<.*>New examples online<", page.Call("GetNewsList"));
+			Assert.Matches("(?s)>2006-05-24T00:00:00</Date>.*>Web services from page script</Title>", page.Call("GetSingleNews", "newsID=2"));
+		}
+
+		[Fact]
+		public void OrdersLooksUpTheOrderAndRefusesIdsOutOfRange()
+		{
+			WebPage page = WebPage.Open("ServiceManager/Orders/DefaultCS.aspx");
+			Assert.Matches("(?s)<OrderID>10248</OrderID>.*<ShipCity>Oslo</ShipCity>", page.Call("", "id=10248"));
+			Assert.Contains("<OrderID>11077</OrderID>", page.Call("", "id=11077"));
+			Assert.StartsWith("System.Exception: ID out of range!", page.Call("", "id=10247"));
+			Assert.StartsWith("System.Exception: ID out of range!", page.Call("", "id=11078"));
+		}
+
 		/// <summary>The rows' numbers of both grids, as "01234 43210".</summary>
 		private static string Items(WebPage page)
 		{

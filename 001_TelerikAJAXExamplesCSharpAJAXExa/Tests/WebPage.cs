@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Generic;
+using System.Linq;
 using System.Net;
 using System.Net.Http;
 using System.Text.RegularExpressions;
@@ -52,12 +53,23 @@ namespace AJAXExamplesCSharp.Tests
 			foreach (Match hidden in Regex.Matches(Html, "<input type=\"hidden\" name=\"([^\"]*)\" id=\"[^\"]*\" value=\"([^\"]*)\""))
 				if (!Array.Exists(fields, field => field.StartsWith(hidden.Groups[1].Value + "=")))
 					form.Add(new KeyValuePair<string, string>(hidden.Groups[1].Value, WebUtility.HtmlDecode(hidden.Groups[2].Value)));
-			foreach (string field in fields)
-			{
-				int equals = field.IndexOf('=');
-				form.Add(new KeyValuePair<string, string>(field.Substring(0, equals), field.Substring(equals + 1)));
-			}
+			form.AddRange(FormFields(fields));
 			return form;
+		}
+
+		private static IEnumerable<KeyValuePair<string, string>> FormFields(string[] fields)
+		{
+			return fields.Select(field => new KeyValuePair<string, string>(field.Substring(0, field.IndexOf('=')), field.Substring(field.IndexOf('=') + 1)));
+		}
+
+		/// <summary>
+		/// Posts these "name=value" fields, as the page's script does, to the web service URL that the
+		/// script posts to, with this method name added; returns the service's answer or its error.
+		/// </summary>
+		public string Call(string method, params string[] fields)
+		{
+			string service = Regex.Match(Html, "request\\.open\\(\"POST\", \"([^\"]*)\"").Groups[1].Value + method;
+			return client.PostAsync(new Uri(new Uri(url), service), new FormUrlEncodedContent(FormFields(fields))).Result.Content.ReadAsStringAsync().Result;
 		}
 
 		private WebPage Send(HttpContent form)

@@ -142,6 +142,23 @@ Public Class PageTests
         Assert.Equal("1", page.Post("AjaxButton1=AJAX request").Text("Label1"))
     End Sub
 
+    <Fact>
+    Public Sub NewsListsTheTitlesAndShowsTheChosenItemOfTheRemoteService()
+        Dim page As WebPage = WebPage.Open("ServiceManager/News/Default.aspx")
+        Assert.Matches("(?s)>AJAX controls released<.*>Web services from page script<.*>New examples online<", page.Call("GetNewsList"))
+        Assert.Matches("(?s)>2006-05-30T00:00:00</Date>.*>New examples online</Title>", page.Call("GetSingleNews", "NewsID=3"))
+    End Sub
+
+    <Fact>
+    Public Sub OrdersLooksUpTheOrder()
+        Assert.Matches("(?s)<OrderID>10250</OrderID>.*<ShipCountry>", WebPage.Open("ServiceManager/Orders/Default.aspx").Call("", "id=10250"))
+    End Sub
+
+    <Fact>
+    Public Sub QuotesGetsTodaysRate()
+        Assert.Matches(">Today's exchange rate EUR/USD: 1\.[1-3]\d<", WebPage.Open("ServiceManager/Quotes/Default.aspx").Call(""))
+    End Sub
+
     ''' <summary>The rows' numbers of both grids, as "01234 43210".</summary>
     Private Shared Function Items(ByVal page As WebPage) As String
         Dim found As String = Numbers(page, "<td>Item (\d)</td>")

@@ -31,12 +31,22 @@ Public Class WebPage
                 form.Add(New KeyValuePair(Of String, String)(hidden.Groups(1).Value, WebUtility.HtmlDecode(hidden.Groups(2).Value)))
             End If
         Next
-        For Each field As String In fields
-            Dim equals As Integer = field.IndexOf("="c)
-            form.Add(New KeyValuePair(Of String, String)(field.Substring(0, equals), field.Substring(equals + 1)))
-        Next
+        form.AddRange(FormFields(fields))
         Html = Read(client.PostAsync(url, New FormUrlEncodedContent(form)).Result)
         Return Me
+    End Function
+
+    Private Shared Function FormFields(ByVal fields() As String) As IEnumerable(Of KeyValuePair(Of String, String))
+        Return fields.Select(Function(field) New KeyValuePair(Of String, String)(field.Substring(0, field.IndexOf("="c)), field.Substring(field.IndexOf("="c) + 1)))
+    End Function
+
+    ''' <summary>
+    ''' Posts these "name=value" fields, as the page's script does, to the web service URL that the
+    ''' script posts to, with this method name added; returns the service's answer or its error.
+    ''' </summary>
+    Public Function [Call](ByVal method As String, ByVal ParamArray fields() As String) As String
+        Dim service As String = Regex.Match(Html, "request\.open\(""POST"", ""([^""]*)""").Groups(1).Value & method
+        Return client.PostAsync(New Uri(New Uri(url), service), New FormUrlEncodedContent(FormFields(fields))).Result.Content.ReadAsStringAsync().Result
     End Function
 
     ''' <summary>The content of the element with this ID, up to its first closing tag.</summary>

@@ -90,10 +90,11 @@ namespace Telerik.AJAXExamplesCSharp.NewsService_SiteFinityCS
 	public class NewsService : System.Web.Services.Protocols.SoapHttpClientProtocol {
         
         /// <summary>
-        /// Calls go to this fixed URL unless Url is changed before Invoke.
+        /// Calls go to the URL set as NewsServiceUrl in Web.config, else to this fixed URL, unless
+        /// Url is changed before Invoke.
         /// </summary>
         public NewsService() {
-            this.Url = "http://news.example/NewsService.asmx";
+            this.Url = System.Web.Configuration.WebConfigurationManager.AppSettings["NewsServiceUrl"] ?? "http://news.example/NewsService.asmx";
         }
         
         [System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://vendor.example/webservices/GetNewsList", RequestNamespace=@"http://vendor.example/webservices/", ResponseNamespace=@"http://vendor.example/webservices/", Use=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)]

@@ -18,8 +18,9 @@ Namespace AJAXExamplesCSharp.NewsService_SiteFinityVB
 
         Public Sub New()
             MyBase.New()
-            ' The endpoint is fixed here; set Url after construction to call a different server.
-            Me.Url = "http://www.sitefinity.com/NewsService.asmx"
+            ' The endpoint is the NewsServiceUrl setting in Web.config, else the fixed one here; set Url
+            ' after construction to call a different server.
+            Me.Url = If(System.Web.Configuration.WebConfigurationManager.AppSettings("NewsServiceUrl"), "http://www.sitefinity.com/NewsService.asmx")
         End Sub
 
         <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://www.telerik.com/webservices/GetNewsList", RequestNamespace:="http://www.telerik.com/webservices/", ResponseNamespace:="http://www.telerik.com/webservices/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)> _

@@ -1,0 +1,1 @@
+<%@ WebService Language="C#" Class="Telerik.AJAXExamplesCSharp.AJAX.Examples.ServiceManager.News.TelerikNewsServiceCS" %>
