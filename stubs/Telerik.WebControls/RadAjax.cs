@@ -257,9 +257,19 @@ window.addEventListener('load', function () {
 		}
 	}
 
-	/// <summary>Once started, ticks every Interval milliseconds, each tick a postback that raises Tick.</summary>
+	/// <summary>Once started, ticks every Interval milliseconds, each tick a postback that raises Tick and gives the focus back where it was.</summary>
 	public class RadAjaxTimer : Control, IPostBackEventHandler
 	{
+		private const string FocusBack =
+@"var kept = JSON.parse(sessionStorage.getItem('RadAjax.focus')), focused = kept && document.getElementById(kept[0]);
+  sessionStorage.removeItem('RadAjax.focus');
+  if (focused) { focused.focus(); if (kept[1] != null) focused.setSelectionRange(kept[1], kept[2]); }";
+
+		private const string KeepFocus =
+@"var focused = document.activeElement;
+  if (focused && focused.id) sessionStorage.setItem('RadAjax.focus', JSON.stringify([focused.id, focused.selectionStart, focused.selectionEnd]));
+  ";
+
 		public delegate void TickDelegate(object sender, TickEventArgs e);
 
 		public event TickDelegate Tick;
@@ -296,9 +306,11 @@ window.addEventListener('load', function () {
 
 		protected override void Render(HtmlTextWriter writer)
 		{
+			writer.Write("<span id=\"{0}\"></span>", ClientID);
+			AjaxScript.Write(writer, null, new string[0], new string[] { FocusBack });
 			if (AutoStart)
-				writer.Write("<script type=\"text/javascript\">setTimeout(function () {{ __doPostBack({0}, ''); }}, {1});</script>",
-					AjaxScript.Quote(UniqueID), Interval);
+				writer.Write("<script type=\"text/javascript\">setTimeout(function () {{ {2}__doPostBack({0}, ''); }}, {1});</script>",
+					AjaxScript.Quote(UniqueID), Interval, KeepFocus);
 		}
 	}
 
