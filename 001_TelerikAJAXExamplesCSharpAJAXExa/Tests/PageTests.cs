@@ -118,6 +118,12 @@ namespace AJAXExamplesCSharp.Tests
 			Assert.Contains("User \"" + bob + "\" joined the room.", first.Post("__EVENTTARGET=timer1").Html);
 			Assert.Contains("<b>" + ann + ":</b> Hello", first.Post("messageBox=Hello", "sendButton=Send").Html);
 			Assert.Contains("<b>" + ann + ":</b> Hello", second.Post("__EVENTTARGET=timer1").Html);
+			WebPage[] room = Enumerable.Range(0, 6).Select(i => WebPage.Open("AjaxTimer/TimerWithManager/DefaultCS.aspx").Post("userName=" + bob + i, "enterButton=Enter the room")).ToArray();
+			System.Threading.Tasks.Parallel.For(0, room.Length, i =>
+			{
+				for (int n = 0; n < 40; n++)
+					room[i].Post(i % 2 == 0 ? new[] { "__EVENTTARGET=timer1" } : new[] { "messageBox=Hi", "sendButton=Send" });
+			});
 		}
 
 		[Fact]
@@ -151,6 +157,8 @@ namespace AJAXExamplesCSharp.Tests
 			page.Post("TextBox1=40", "Button1=Set");
 			Assert.Contains("<div id=\"LoadingPanel1\" style=\"display:none;opacity:0.6;", page.Html);
 			Assert.Contains("<div id=\"LoadingPanel2\" style=\"display:none;opacity:0.6;", page.Html);
+			Assert.Contains("<div id=\"LoadingPanel1\" style=\"display:none;opacity:0.6;", page.Post("TextBox1=150", "Button1=Set").Html);
+			Assert.Contains("<div id=\"LoadingPanel1\" style=\"display:none;opacity:0.6;", page.Post("TextBox1=", "Button1=Set").Html);
 			Assert.Equal("43210", Numbers(page.Post("TextBox1=40", "__EVENTTARGET=Datagrid1$ctl00$ctl00"), "<td>(\\d)</td>"));
 		}
 
@@ -210,6 +218,7 @@ namespace AJAXExamplesCSharp.Tests
 			Assert.Equal("Task2 Task3 Task4 Task5 Write a report", Tasks(page.Post("__EVENTTARGET=TasksCS$DataGrid1$ctl01$ctl00")));
 			page.Post("__EVENTTARGET=lbSearch").Post("SearchCS$TextBox1=report", "SearchCS$Button1=Search");
 			Assert.Equal("Write a report", Tasks(page));
+			Assert.Equal("", Tasks(page.Post("SearchCS$TextBox1=Write*report", "SearchCS$Button1=Search")));
 			page.Post("__EVENTTARGET=lbLogin").Post("LoginCS$btnLogin=Log out");
 			Assert.Contains("Not logged yet.", page.Html);
 			Assert.Contains("To access this control you have to log in.", page.Post("__EVENTTARGET=lbTasks").Html);

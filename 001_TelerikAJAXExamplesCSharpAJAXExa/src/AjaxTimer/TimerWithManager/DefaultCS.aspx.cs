@@ -40,6 +40,17 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.AjaxTimer.TimerWithManager
 			base.OnInit (e);
 		}
 
+		/// <summary>
+		/// Every visitor's requests share the user and message lists, so their events run one at a time.
+		/// </summary>
+		protected override void RaisePostBackEvent(IPostBackEventHandler sourceControl, string eventArgument)
+		{
+			lock(Application)
+			{
+				base.RaisePostBackEvent(sourceControl, eventArgument);
+			}
+		}
+
 		private void InitializeComponent()
 		{    
 			this.enterButton.Click += new System.EventHandler(this.enterButton_Click);
@@ -87,7 +98,7 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.AjaxTimer.TimerWithManager
 
 		/// <summary>
 		/// The list lives in Application state and is shared by all sessions; the same instance is
-		/// returned and changed in place, with no locking here.
+		/// returned and changed in place, under the lock that RaisePostBackEvent holds.
 		/// </summary>
 		private ArrayList GetUserList()
 		{
@@ -192,7 +203,8 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.AjaxTimer.TimerWithManager
 				}
 			}
 
-			for(int i = 0; i < usersList.Items.Count; i++)
+			// Walks backwards because items are removed inside the loop.
+			for(int i = usersList.Items.Count - 1; i >= 0; i--)
 			{
 				ListItem item = (ListItem)usersList.Items[i];
 
@@ -213,7 +225,8 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.AjaxTimer.TimerWithManager
 		/// </summary>
 		private void CheckIdleUsers(ArrayList users)
 		{
-			for(int i = 0; i < users.Count; i++)
+			// Walks backwards because RemoveUser takes the user out of the list being walked.
+			for(int i = users.Count - 1; i >= 0; i--)
 			{
 				ChatUser user = (ChatUser)users[i];
 				TimeSpan ts = DateTime.Now.Subtract(user.LastAction);
@@ -222,8 +235,6 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.AjaxTimer.TimerWithManager
 				{
 					if(ts.TotalSeconds > (60 * 10))
 					{
-						// RemoveUser takes the user out of the list being walked, so the next
-						// entry shifts into index i and is skipped on this pass.
 						RemoveUser(users, user);
 					}
 					else
@@ -268,9 +279,11 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.AjaxTimer.TimerWithManager
 					message.ReadByUsers.Add(Session[userNameHolder.Text]);
 				}
 
-				// A message is dropped once its reader count matches the current number of users,
-				// meaning every user still present has seen it.
-				if(message.ReadByUsers.Count == users.Count)
+				// A message is dropped once every user still present has seen it.
+				bool readByAll = true;
+				foreach(ChatUser user in users)
+					readByAll &= message.IsReadByUser(user.UserName);
+				if(readByAll)
 					removedMessages.Add(message);
 				
 			}

@@ -8,7 +8,7 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.Common.LoadingUserControls
 	using Telerik.QuickStart;
 	
 	/// <summary>
-	/// Searches the host page's task list by name prefix.
+	/// Searches the host page's task list for names that contain the text.
 	/// </summary>
 	public class UserCS : System.Web.UI.UserControl
 	{
@@ -47,9 +47,10 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.Common.LoadingUserControls
 		{
 			DataView dv = new DataView(Tasks);
 
-			// Single quotes are doubled so the text stays inside the filter literal; the pattern
-			// uses DataView LIKE wildcards.
-			dv.RowFilter = string.Format("TaskName like '*{0}%'", TextBox1.Text.Replace("'", "''"));
+			// Single quotes are doubled so the text stays inside the filter literal, and the text's
+			// wildcards and brackets are bracketed so they match themselves; the pattern uses
+			// DataView LIKE wildcards.
+			dv.RowFilter = string.Format("TaskName like '*{0}%'", System.Text.RegularExpressions.Regex.Replace(TextBox1.Text.Replace("'", "''"), @"[*%\[\]]", "[$0]"));
 
 			this.DataGrid1.DataSource = dv;
 			this.DataGrid1.DataBind();	

@@ -147,12 +147,13 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.LoadingPanel.Transparency
 		}
 		#endregion
 		/// <summary>
-		/// The range validator is expected to have checked the text; int.Parse throws on text that
-		/// is empty or not a number.
+		/// Text that the range validator refuses, or that is empty, leaves both panels as they were.
 		/// </summary>
 		protected void Button1_Click(object sender, EventArgs e)
 		{
-			int transp = int.Parse(TextBox1.Text);
+			int transp;
+			if(!Page.IsValid || !int.TryParse(TextBox1.Text, out transp))
+				return;
 			// Both panels always receive the same value.
 			this.LoadingPanel1.Transparency = this.LoadingPanel2.Transparency = transp;
 		}

@@ -49,9 +49,9 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.Panel.ClientEvents
 		{			
 			System.Threading.Thread.Sleep(2000);
 			string output;
-			// Seeded with the current millisecond, so two clicks within the same millisecond
+			// Seeded from the clock's tick count, so only two clicks within the same millisecond
 			// produce the same ORDERID.
-			Random rand = new Random(DateTime.Now.Millisecond);
+			Random rand = new Random();
 			output = string.Format("Your ORDERID is {0}.", rand.Next());
 			// The added text holds a <br /> tag, which the label renders as HTML.
 			if (CheckBox1.Checked)
