@@ -73,6 +73,13 @@ Public Class PageTests
         Assert.Contains("User """ & bob & """ joined the room.", first.Post("__EVENTTARGET=timer1").Html)
         Assert.Contains("<b>" & ann & ":</b> Hello", first.Post("messageBox=Hello", "sendButton=Send").Html)
         Assert.Contains("<b>" & ann & ":</b> Hello", second.Post("__EVENTTARGET=timer1").Html)
+        Dim room As WebPage() = Enumerable.Range(0, 6).Select(Function(i) WebPage.Open("AjaxTimer/TimerWithManager/Default.aspx").Post("userName=" & bob & i, "enterButton=Enter the room")).ToArray()
+        Parallel.For(0, room.Length,
+            Sub(i)
+                For n As Integer = 1 To 40
+                    If i Mod 2 = 0 Then room(i).Post("__EVENTTARGET=timer1") Else room(i).Post("messageBox=Hi", "sendButton=Send")
+                Next
+            End Sub)
     End Sub
 
     <Fact>
@@ -101,6 +108,8 @@ Public Class PageTests
         page.Post("TextBox1=25", "Button1=Set")
         Assert.Contains("<div id=""LoadingPanel1"" style=""display:none;opacity:0.75;", page.Html)
         Assert.Contains("<div id=""LoadingPanel2"" style=""display:none;opacity:0.75;", page.Html)
+        Assert.Contains("<div id=""LoadingPanel1"" style=""display:none;opacity:0.75;", page.Post("TextBox1=150", "Button1=Set").Html)
+        Assert.Contains("<div id=""LoadingPanel1"" style=""display:none;opacity:0.75;", page.Post("TextBox1=", "Button1=Set").Html)
         Assert.Equal("43210", Numbers(page.Post("TextBox1=25", "__EVENTTARGET=Datagrid1$ctl00$ctl00"), "<td>(\d)</td>"))
     End Sub
 

@@ -44,6 +44,16 @@ Namespace AJAXExamplesVBNET.AJAX.Examples.AjaxTimer.TimerWithManager
 			MyBase.OnInit(e)
 		End Sub
 #End Region
+
+		''' <summary>
+		''' Every visitor's requests share the user and message lists, so their events run one at a time.
+		''' </summary>
+		Protected Overrides Sub RaisePostBackEvent(ByVal sourceControl As IPostBackEventHandler, ByVal eventArgument As String)
+			SyncLock Application
+				MyBase.RaisePostBackEvent(sourceControl, eventArgument)
+			End SyncLock
+		End Sub
+
 		Protected WithEvents enterButton As System.Web.UI.WebControls.Button
 
 		Private Sub enterButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles enterButton.Click
@@ -79,7 +89,8 @@ Namespace AJAXExamplesVBNET.AJAX.Examples.AjaxTimer.TimerWithManager
 
 
 		''' <summary>
-		''' One list shared by every visitor through Application state, created on first use.
+		''' One list shared by every visitor through Application state, created on first use; callers
+		''' hold the lock that RaisePostBackEvent takes.
 		''' </summary>
 		Private Function GetUserList() As ArrayList
 			Dim users As ArrayList = Nothing
@@ -218,9 +229,12 @@ Namespace AJAXExamplesVBNET.AJAX.Examples.AjaxTimer.TimerWithManager
 					message.ReadByUsers.Add(Me.Session(Me.userNameHolder.Text))
 				End If
 
-				' The author counts as a reader from the start. With 3 users, the author plus 2
-				' readers gives 3 and the message is dropped.
-				If message.ReadByUsers.Count = users.Count Then
+				' The message is dropped once every user still present has read it.
+				Dim readByAll As Boolean = True
+				For Each user As ChatUser In users
+					readByAll = readByAll AndAlso message.IsReadByUser(user.UserName)
+				Next
+				If readByAll Then
 					' add the message to the list for deleting
 					forRemove.Add(message)
 				End If

@@ -132,8 +132,9 @@ Namespace AJAXExamplesVBNET.AJAX.Examples.LoadingPanel.Transparency
 #End Region
 
         Protected Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
-            ' Int32.Parse throws on empty or non-numeric text.
-            Dim transparency As Integer = System.Int32.Parse(Me.TextBox1.Text)
+            ' Text that the range validator refuses, or that is empty, leaves both panels as they were.
+            Dim transparency As Integer
+            If Not Me.IsValid OrElse Not System.Int32.TryParse(Me.TextBox1.Text, transparency) Then Return
             ' Both loading panels get the same transparency value.
             Me.LoadingPanel1.Transparency = transparency
             Me.LoadingPanel2.Transparency = transparency

@@ -47,8 +47,8 @@ Public Class DefaultVB
         Thread.Sleep(2000)
 
         ' Generates a random order ID
-        Dim r As New Random(DateTime.Now.Millisecond)
-        ' The seed is the current millisecond, 0 to 999, and Next() returns a non-negative Int32.
+        Dim r As New Random()
+        ' The seed is the clock's tick count, and Next() returns a non-negative Int32.
         Dim orderID As String = String.Format("Your ORDERID is {0}.", r.Next())
 
         If CheckBox1.Checked Then
