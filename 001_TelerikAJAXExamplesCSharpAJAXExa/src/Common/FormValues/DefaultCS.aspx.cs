@@ -148,9 +148,9 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.Common.FormValues
 			}
 		}
 
-		private void BindDropDown(DropDownList dropDown, string[] personalGroups)
+		private void BindDropDown(DropDownList dropDown, string[] items)
 		{
-			dropDown.DataSource = personalGroups;
+			dropDown.DataSource = items;
 			dropDown.DataBind();
 		}
 

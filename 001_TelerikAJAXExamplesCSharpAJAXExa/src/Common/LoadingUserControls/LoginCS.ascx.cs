@@ -58,7 +58,7 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.Common.LoadingUserControls
 		/// </summary>
 		private void InitializeComponent()
 		{    
-			this.btnLogin.Click += new System.EventHandler(this.CallbackButton1_Click);
+			this.btnLogin.Click += new System.EventHandler(this.btnLogin_Click);
 			this.Load += new System.EventHandler(this.Page_Load);
 
 		}
@@ -76,7 +76,7 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.Common.LoadingUserControls
 			}
 		}
 
-		private void CallbackButton1_Click(object sender, System.EventArgs e)
+		private void btnLogin_Click(object sender, System.EventArgs e)
 		{
 			if(this.Logged)
 			{

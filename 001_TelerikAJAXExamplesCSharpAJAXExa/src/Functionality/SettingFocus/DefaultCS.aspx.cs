@@ -51,9 +51,8 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.Functionality.SettingFocus
 
 		private void LoadContinents()
 		{
-			// Despite the name, this holds the file path that goes into the connection string.
-			string connectionString = Server.MapPath("~/AJAX/Data/Countries.mdb");
-			OleDbConnection con = new OleDbConnection(@"Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + connectionString);
+			string fileName = Server.MapPath("~/AJAX/Data/Countries.mdb");
+			OleDbConnection con = new OleDbConnection(@"Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + fileName);
 
 			con.Open();
 			OleDbDataAdapter dataAdapter = new OleDbDataAdapter("SELECT * FROM Continents", con);
@@ -93,8 +92,8 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.Functionality.SettingFocus
 			// "-1" is the placeholder value, so no query runs for it and the list stays as it was.
 			if(selectedValue != "-1")
 			{
-				string connectionString = Server.MapPath("~/AJAX/Data/Countries.mdb");
-				OleDbConnection con = new OleDbConnection(@"Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + connectionString);
+				string fileName = Server.MapPath("~/AJAX/Data/Countries.mdb");
+				OleDbConnection con = new OleDbConnection(@"Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + fileName);
 				con.Open();
 
 				OleDbDataAdapter dataAdapter;
@@ -127,8 +126,8 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.Functionality.SettingFocus
 			// A placeholder country clears and disables the city list instead of querying.
 			if(selectedValue != "-1")
 			{
-				string connectionString = Server.MapPath("~/AJAX/Data/Countries.mdb");
-				OleDbConnection con = new OleDbConnection(@"Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + connectionString);
+				string fileName = Server.MapPath("~/AJAX/Data/Countries.mdb");
+				OleDbConnection con = new OleDbConnection(@"Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + fileName);
 				con.Open();
 
 				OleDbDataAdapter dataAdapter;

@@ -151,11 +151,11 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.LoadingPanel.Transparency
 		/// </summary>
 		protected void Button1_Click(object sender, EventArgs e)
 		{
-			int transp;
-			if(!Page.IsValid || !int.TryParse(TextBox1.Text, out transp))
+			int transparency;
+			if(!Page.IsValid || !int.TryParse(TextBox1.Text, out transparency))
 				return;
 			// Both panels always receive the same value.
-			this.LoadingPanel1.Transparency = this.LoadingPanel2.Transparency = transp;
+			this.LoadingPanel1.Transparency = this.LoadingPanel2.Transparency = transparency;
 		}
 	}
 }
