@@ -206,7 +206,7 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.AjaxTimer.TimerWithManager
 			// Walks backwards because items are removed inside the loop.
 			for(int i = usersList.Items.Count - 1; i >= 0; i--)
 			{
-				ListItem item = (ListItem)usersList.Items[i];
+				ListItem item = usersList.Items[i];
 
 				if(ChatUser.GetByUserName(users, item.Value) == null)
 				{

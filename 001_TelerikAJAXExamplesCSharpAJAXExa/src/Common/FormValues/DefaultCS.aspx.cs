@@ -99,17 +99,10 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.Common.FormValues
 		}
 
 		/// <summary>
-		/// The local view here goes unused; BindGrid gets its filtering from the dataView property.
+		/// BindGrid gets its filtering from the dataView property.
 		/// </summary>
 		private void contactsFilterDropDown_SelectedIndexChanged(object sender, System.EventArgs e)
 		{
-			DataView dataView = new DataView(dataTable);
-
-			ListItem item = contactsFilterDropDown.Items[contactsFilterDropDown.SelectedIndex];
-
-			if(item.Value != "All")
-				dataView.RowFilter = String.Format("Type = '{0}'", item.Value);
-
 			BindGrid();	
 		}
 	

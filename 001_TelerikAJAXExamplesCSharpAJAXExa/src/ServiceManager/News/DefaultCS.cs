@@ -59,9 +59,7 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.ServiceManager.News
 			Telerik.AJAXExamplesCSharp.NewsService_SiteFinityCS.NewsService telerikNewsWebService = 
 				new Telerik.AJAXExamplesCSharp.NewsService_SiteFinityCS.NewsService();
 			
-			Telerik.AJAXExamplesCSharp.NewsService_SiteFinityCS.NewsData[] newslist = telerikNewsWebService.GetNewsList();
-			
-			return newslist;
+			return telerikNewsWebService.GetNewsList();
 		}
 
 		[WebMethod]
@@ -70,9 +68,7 @@ namespace Telerik.AJAXExamplesCSharp.AJAX.Examples.ServiceManager.News
 			Telerik.AJAXExamplesCSharp.NewsService_SiteFinityCS.NewsService telerikNewsWebService = 
 				new Telerik.AJAXExamplesCSharp.NewsService_SiteFinityCS.NewsService();
 			
-			Telerik.AJAXExamplesCSharp.NewsService_SiteFinityCS.NewsData newsItem = telerikNewsWebService.GetSingleNews(newsID);
-			
-			return newsItem;
+			return telerikNewsWebService.GetSingleNews(newsID);
 		}
 	}
 }
