@@ -182,8 +182,7 @@ Namespace AJAXExamplesVBNET.AJAX.Examples.AjaxTimer.TimerWithManager
 			For i As Integer = users.Count - 1 To 0 Step -1
 				Dim user As ChatUser = CType(users(i), ChatUser)
 
-				Dim currentDate As DateTime = DateTime.Now
-				Dim span As TimeSpan = currentDate.Subtract(user.LastAction)
+				Dim span As TimeSpan = DateTime.Now.Subtract(user.LastAction)
 				Dim item As ListItem
 				' if user is idle for more than 5 minutes mark him as idle (yellow)
 				If span.TotalSeconds > 5 * 60 Then

@@ -49,14 +49,14 @@ Public Class DefaultVB
         ' Generates a random order ID
         Dim r As New Random()
         ' The seed is the clock's tick count, and Next() returns a non-negative Int32.
-        Dim orderID As String = String.Format("Your ORDERID is {0}.", r.Next())
+        Dim output As String = String.Format("Your ORDERID is {0}.", r.Next())
 
         If CheckBox1.Checked Then
             ' This is markup, and the label renders it as a line break.
-            orderID += "<br />Invoice will be sent to your billing address."
+            output += "<br />Invoice will be sent to your billing address."
         End If
 
-        ConfirmationLabel.Text = orderID
+        ConfirmationLabel.Text = output
     End Sub
 End Class
 End Namespace

@@ -2,7 +2,7 @@ Imports System.Web.UI
 Imports System.Web.UI.WebControls
 Imports System.Web.UI.HtmlControls
 Imports Telerik.QuickStart
-Imports telerik.Webcontrols
+Imports Telerik.WebControls
 Namespace AJAXExamplesVBNET.AJAX.Examples.ServiceManager.News
 ''' <summary>
 ''' Page with no server-side code; all of its behaviour is declared in markup.
